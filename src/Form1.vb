@@ -700,10 +700,11 @@ Public Class Form1
             Exit Sub
         End If
 
-        ' Only the hidden layer receives the image; ViewPictureBox shows it once Grp1 is next
-        ' rebuilt from GrpWrite.
+        ' The hidden layer receives the image, and Grp1 is rebuilt from it so ViewPictureBox
+        ' shows it at once.
         GrpWrite.Load(LoadFileDialog.FileName)
         GrpWrite.Reflash()
         GrpWrite.Reset()
+        View_Grp1()
     End Sub
 End Class

@@ -51,7 +51,7 @@ Public Class GraphicClass
 
 
     '描画エリアの配列を渡す
-    Public Function GetImage() As Object
+    Public Function GetImage() As Image
         If _bmp Is Nothing Then
             Return _bmp
         Else
@@ -201,8 +201,8 @@ Public Class GraphicClass
     '点の描画
     Public Sub PSet(ByVal x As Integer, ByRef y As Integer)
         Try
-            ' Draws a zero-length line with the current pen. Any drawing error is swallowed.
-            _grp.DrawLine(描画ペン, x, y, x, y)
+            ' Colours the pixel (x, y) with the current pen's colour. Any error is swallowed.
+            _bmp.SetPixel(x, y, 描画ペン.Color)
         Catch ex As Exception
         End Try
     End Sub
@@ -234,7 +234,7 @@ Public Class GraphicClass
     '四角を描く
     Public Sub Box(ByVal 左上X As Integer, ByVal 左上Y As Integer, ByVal 右下X As Integer, ByVal 右下Y As Integer)
         Try
-            _grp.DrawRectangle(描画ペン, 左上X, 左上Y, 右下X, 右下Y)
+            _grp.DrawRectangle(描画ペン, 左上X, 左上Y, 右下X - 左上X, 右下Y - 左上Y)
         Catch ex As Exception
         End Try
     End Sub
