@@ -69,6 +69,7 @@ Public Class GraphicClass
     '塗り潰しブラシの色設定
     Public Sub SetBrushColor(ByVal col As Color)
         If _bmp Is Nothing Then Exit Sub
+        描画ブラシ.Dispose()
         描画ブラシ = New SolidBrush(col)
     End Sub
 
@@ -171,6 +172,7 @@ Public Class GraphicClass
 
     '描画エリアをリセットする
     Public Sub Reset()
+        _grp.Dispose()
         _grp = Graphics.FromImage(_bmp)
     End Sub
 
@@ -266,7 +268,9 @@ Public Class GraphicClass
             Dim p1 As Point = New Point(x1, y1)
             Dim p2 As Point = New Point(x2, y2)
             Dim ps() As Point = {p1, p2}
-            _grp.FillPolygon(描画ブラシ, ps)
+            Using pn As New Pen(描画ブラシ, 描画ペン.Width)
+                _grp.DrawLines(pn, ps)
+            End Using
         Catch ex As Exception
         End Try
     End Sub
@@ -301,10 +305,11 @@ Public Class GraphicClass
         If _bmp Is Nothing Then Return False
         Try
             ' FileMode.Open fails when the file does not exist, and then the method returns False.
-            Dim stm As FileStream = New FileStream(fname, FileMode.Open)
-            _PicBox.Image = Image.FromStream(stm)
-            stm.Close()
+            Using stm As FileStream = New FileStream(fname, FileMode.Open, FileAccess.Read)
+                _PicBox.Image = New Bitmap(Image.FromStream(stm))
+            End Using
             _bmp = _PicBox.Image
+            Reset()
             ret = True
         Catch ex As Exception
         End Try

@@ -56,6 +56,8 @@ Public Class GraphicClassTests
         Assert.Equal(Color.Yellow.ToArgb(), g.Point(60, 30).ToArgb())
         g.SetBrushColor(Color.Blue)
         g.FillCircle(75, 75, 5)
+        g.FillLine(10, 80, 40, 80)
+        Assert.Equal(Color.Blue.ToArgb(), g.Point(25, 80).ToArgb())
         Assert.Equal(Color.Blue.ToArgb(), g.Point(75, 75).ToArgb())
         Assert.Equal(Color.Black.ToArgb(), g.Point(100, 0).ToArgb())
     End Sub
@@ -115,6 +117,9 @@ Public Class GraphicClassTests
             Assert.True(other.Load(file))
             Assert.Equal(1, Ink(other.GetImage(), 50, 50))
             Assert.Equal(0, Ink(other.GetImage(), 5, 5))
+            ' 読み込んだ画像へそのまま描ける
+            other.Line(0, 5, 99, 5)
+            Assert.Equal(1, Ink(other.GetImage(), 5, 5))
         Next
         IO.File.WriteAllText(file, "no picture")
         Assert.False(g.Load(file))
