@@ -52,11 +52,7 @@ Public Class GraphicClass
 
     '描画エリアの配列を渡す
     Public Function GetImage() As Image
-        If _bmp Is Nothing Then
-            Return _bmp
-        Else
-            Return _bmp
-        End If
+        Return _bmp
     End Function
 
 
@@ -115,8 +111,8 @@ Public Class GraphicClass
         Dim s As SizeF = GetViewStrSize(str)
         ' Example: text measured at 40 x 20 with x=100, y=50 is drawn at 80, 40, centred on the
         ' given point.
-        x = CInt(x - s.Width() / 2)
-        y = CInt(y - s.Height() / 2)
+        x = CInt(x - s.Width / 2)
+        y = CInt(y - s.Height / 2)
         _grp.DrawString(str, _font, Brushes.Black, x, y)
     End Sub
 
@@ -161,11 +157,9 @@ Public Class GraphicClass
     '画像データの重ね書き
     Public Sub Superposition(ByVal img_sel As Image)
         If _bmp Is Nothing Then Exit Sub
-        Dim x As Integer = img_sel.Width
-        Dim y As Integer = img_sel.Height
 
         ' Draws the image at the canvas origin, stretched to its own width and height.
-        _grp.DrawImage(img_sel, 0, 0, x, y)
+        _grp.DrawImage(img_sel, 0, 0, img_sel.Width, img_sel.Height)
 
     End Sub
 
