@@ -141,7 +141,7 @@ Public Class Form1
         End If
 
         If 描画モード = 4 Then
-            '連続直線
+            '直線
 
             Grp1.Superposition(GrpWrite.GetImage())
             Dim kakudo As Integer = 0
@@ -158,7 +158,7 @@ Public Class Form1
         End If
 
         If 描画モード = 5 Then
-            '直線
+            '連続直線
 
             Grp1.Superposition(GrpWrite.GetImage())
             ' The preview segment runs from the last clicked point, which only MouseDown moves
@@ -217,7 +217,7 @@ Public Class Form1
             End If
 
             If 描画モード = 4 Then
-                '連続直線
+                '直線
                 Dim kakudo As Integer = 0
                 Dim sa As Integer = CType(360 / 分割数, Integer)
 
@@ -230,7 +230,7 @@ Public Class Form1
             End If
 
             If 描画モード = 5 Then
-                '直線
+                '連続直線
                 GrpWrite.FillLine(OLD_CursorX, OLD_CursorY, e.X, e.Y)
                 Dim kakudo As Integer = 0
                 Dim sa As Integer = CType(360 / 分割数, Integer)
@@ -444,7 +444,6 @@ Public Class Form1
     ''' </summary>
     Private Sub ViewString(Grp As GraphicClass, 文字列 As String, haba_X As Integer, haba_Y As Integer)
         Dim repetto As Integer = CType(intervalNumericUpDown.Value, Integer)
-        Dim FontSIze As Integer = CType(FontSizeNumericUpDown.Value, Integer)
         Dim kakudo As Double = 0
         Dim sa As Double = repetto
 
